@@ -47,6 +47,12 @@ namespace Blob.Tests
             get { return Answers.Count; }
         }
 
+        // Drops the answers that no dialog took.
+        public static void Forget()
+        {
+            Answers.Clear();
+        }
+
         public static void Answer(params Action<Form>[] answers)
         {
             foreach (Action<Form> a in answers) Answers.Enqueue(a);

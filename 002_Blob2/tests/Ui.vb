@@ -37,6 +37,11 @@ Public Module Ui
         End Get
     End Property
 
+    ''' <summary>Drops the answers that no dialog took.</summary>
+    Public Sub Forget()
+        Answers.Clear()
+    End Sub
+
     Public Sub Answer(ParamArray answers() As Action(Of Form))
         For Each a In answers
             Ui.Answers.Enqueue(a)
