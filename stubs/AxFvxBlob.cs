@@ -52,6 +52,7 @@ namespace AxFVXCOMBLOBLib
         private List<int> m_results = new List<int>();
         private int[] m_labels = new int[0];
         private int m_x0, m_y0, m_w, m_h, m_measured;
+        private double m_cos = 1, m_sin;
 
         public int MinSize { get; set; }
         public int MaxSize { get; set; }
@@ -92,7 +93,9 @@ namespace AxFVXCOMBLOBLib
             m_labels = Enumerable.Repeat(-1, m_w * m_h).ToArray();
             m_regions.Clear();
             m_children.Clear();
-            double cos = Math.Cos(angle * Math.PI / 180), sin = Math.Sin(angle * Math.PI / 180);
+            // The bounding rectangles are measured and turned back with the angle of this Execute.
+            m_cos = Math.Cos(angle * Math.PI / 180);
+            m_sin = Math.Sin(angle * Math.PI / 180);
             int[] stack = new int[m_w * m_h];
             for (int start = 0; start < m_labels.Length; start++)
             {
@@ -105,7 +108,7 @@ namespace AxFVXCOMBLOBLib
                 while (top > 0)
                 {
                     int p = stack[--top], x = p % m_w, y = p / m_w;
-                    r.Add(x + m_x0, y + m_y0, cos, sin, ScanKey(arrange, x, y));
+                    r.Add(x + m_x0, y + m_y0, m_cos, m_sin, ScanKey(arrange, x, y));
                     if (x == 0 || y == 0 || x == m_w - 1 || y == m_h - 1) r.Edge = true;
                     for (int d = 0; d < 8; d += 8 / conn)
                     {
@@ -246,7 +249,7 @@ namespace AxFVXCOMBLOBLib
             double cx = r.SumX / r.Area, cy = r.SumY / r.Area;
             double mxx = r.SumXX / r.Area - cx * cx, myy = r.SumYY / r.Area - cy * cy, mxy = r.SumXY / r.Area - cx * cy;
             double mean = (mxx + myy) / 2, spread = Math.Sqrt((mxx - myy) * (mxx - myy) / 4 + mxy * mxy);
-            double cos = Math.Cos(angle * Math.PI / 180), sin = Math.Sin(angle * Math.PI / 180);
+            double cos = m_cos, sin = m_sin;
             result.blob_no = id;
             result.color = r.Color;
             result.area = r.Area;
