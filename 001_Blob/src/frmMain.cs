@@ -72,6 +72,9 @@ namespace Blob
                         // rest of the session is file-only and close skips CloseDevice.
                         return;
                     }
+                    // The flag is set as soon as the device is open. FormClosed uses it to decide
+                    // whether CloseDevice is needed.
+                    m_blnVideoOpened = true;
 
                     // The pause comes between opening the device and the first size change and
                     // grab. It gives the camera time after OpenDevice.
@@ -89,13 +92,10 @@ namespace Blob
                         //取込みに失敗
                         axFvxVideo1.GetErrReport(ref reportCode);
                         MessageBox.Show("ビデオの取込に失敗しました｡ ErrCode= " + reportCode + "\r\n画像ファイルのみの利用になります。");
-                        // After a grab failure the device stays open, but the flag is still false,
-                        // so CloseDevice is not called on exit.
+                        // After a grab failure Grab stays disabled; the device stays open until
+                        // CloseDevice on exit.
                         return;
                     }
-                    // The flag is set only after a successful first grab. FormClosed uses it to
-                    // decide whether CloseDevice is needed.
-                    m_blnVideoOpened = true;
                     btnGrab.Enabled = true;
 
                     axFvxChangeImage1.FixedLevel(axFvxImageGray.GetOcx(), axFvxImageBin.GetOcx(), 128);
@@ -134,6 +134,7 @@ namespace Blob
                 //取込みに失敗
                 axFvxVideo1.GetErrReport(ref reportCode);
                 MessageBox.Show("ビデオの取込に失敗しました｡ ErrCode= " + reportCode);
+                return;
             }
 
             int nBinLevel;
@@ -155,7 +156,10 @@ namespace Blob
             openFileDialog1.Filter = "bitmap file(*.bmp)|*.bmp";
             openFileDialog1.DefaultExt = "*.bmp";
 
-            openFileDialog1.ShowDialog();
+            if (openFileDialog1.ShowDialog() != DialogResult.OK)
+            {
+                return;
+            }
             int nBinLevel;
             if (!Int32.TryParse(txtBinLevel.Text, out nBinLevel))
             {
@@ -163,8 +167,6 @@ namespace Blob
                 txtBinLevel.Text = "128";
             }
 
-            // ShowDialog's result is not checked. A cancelled dialog is detected by an empty
-            // FileName, but a name kept from an earlier pick would load again.
             if (openFileDialog1.FileName.Length > 0)
             {
                 axFvxFileAccess1.FilePath = openFileDialog1.FileName;
@@ -197,12 +199,12 @@ namespace Blob
                 }
 
                 // A 1-bit bitmap is already binary, so it is copied directly to the binary image.
-                // The gray image is cleared so a later threshold change does not redisplay an
-                // older grab.
+                // It also replaces the gray image, so a later threshold change or save does not use
+                // an older grab.
                 if ((axFvxImageTemp.BitPerPixel == 1))
                 {
                     //２値
-                    axFvxImageGray.ClearImage();
+                    axFvxImageTemp.CopyTo(axFvxImageGray.GetOcx());
                     axFvxImageTemp.CopyTo(axFvxImageBin.GetOcx());
                     axFvxDisplayEx1.DrawImage(axFvxImageBin.GetOcx());
                     return;
@@ -398,6 +400,7 @@ namespace Blob
                 frmResult.m_MaxBlobNo = nBlobNo - 1;
                 frmResult.Owner = this;
                 frmResult.ShowDialog();
+                frmResult.Dispose();
             }
         }
 
@@ -407,15 +410,17 @@ namespace Blob
             saveFileDialog1.Filter = "bitmap file(*.bmp)|*.bmp";
             saveFileDialog1.DefaultExt = "*.bmp";
 
-            saveFileDialog1.ShowDialog();
+            if (saveFileDialog1.ShowDialog() != DialogResult.OK)
+            {
+                return;
+            }
 
             if (saveFileDialog1.FileName.Length > 0)
             {
                 axFvxFileAccess1.FilePath = saveFileDialog1.FileName;
                 try
                 {
-                    // Only the gray image is saved. After a 1-bit bitmap load it has been cleared,
-                    // so the binary image shown on screen is not what gets written.
+                    // Only the gray image is saved; after a 1-bit bitmap load it holds that bitmap.
                     axFvxFileAccess1.SaveBitmap(axFvxImageGray.GetOcx());
                 }
                 catch (Exception )
@@ -438,9 +443,12 @@ namespace Blob
                 int bin_level;
 
                 // The KeyPress filter lets only digits and backspace through, but pasted text
-                // still reaches here. int.Parse throws on non-digits or on values beyond int
-                // range.
-                bin_level = int.Parse(txtBinLevel.Text);
+                // still reaches here. Text that is not a number within int range does nothing,
+                // as an empty box does.
+                if (!int.TryParse(txtBinLevel.Text, out bin_level))
+                {
+                    return;
+                }
 
                 //入力が0以下の場合は0にする
                 if (bin_level < 0)
@@ -455,8 +463,7 @@ namespace Blob
                     txtBinLevel.Text = "255";
                 }
 
-                // Every edit re-thresholds the current gray image, including after a binary bitmap
-                // load has cleared it.
+                // Every edit re-thresholds the current gray image, including a loaded binary bitmap.
                 axFvxChangeImage1.FixedLevel(axFvxImageGray.GetOcx(), axFvxImageBin.GetOcx(), bin_level);
                 axFvxDisplayEx1.DrawImage(axFvxImageBin.GetOcx());
             }

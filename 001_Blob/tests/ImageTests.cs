@@ -139,6 +139,8 @@ namespace Blob.Tests
             Ui.Key(level, '0');
             Assert.Equal("255", level.Text);
             Assert.Equal(Black, Ui.Pixel(form, 120, 120));
+            level.Text = "abc";
+            Assert.Equal(Black, Ui.Pixel(form, 120, 120));
             form.Close();
         }
 
@@ -159,6 +161,10 @@ namespace Blob.Tests
             Ui.Get<TextBox>(form, "txtBinLevel").Text = "100";
             Assert.Equal(Black, Ui.Pixel(form, 10, 10));
             Assert.Equal(White, Ui.Pixel(form, 120, 120));
+            File.Delete(saved);
+            Ui.Answer(f => f.Controls.OfType<Button>().First(b => b.Text == "Cancel").PerformClick());
+            Ui.Click(form, "btnSaveImage");
+            Assert.False(File.Exists(saved));
             form.Close();
         }
     }
