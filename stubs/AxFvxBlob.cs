@@ -255,6 +255,7 @@ namespace AxFVXCOMBLOBLib
             result.area = r.Area;
             result.total_area = r.TotalArea;
             result.hole_num = Children(id).Count;
+            result.sibling_num = Children(r.Parent).Count - 1;
             result.center_x = cx;
             result.center_y = cy;
             result.x_min = r.MinX;

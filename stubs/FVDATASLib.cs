@@ -41,7 +41,7 @@ namespace FVDATASLib
 
     public class FvBlobResult
     {
-        public int blob_no, color, area, total_area, hole_num, x_min, x_max, y_min, y_max;
+        public int blob_no, color, area, total_area, hole_num, sibling_num, x_min, x_max, y_min, y_max;
         public double perim, center_x, center_y, ellipse_long, ellipse_short, ellipse_angle;
         public double bounding_top_x, bounding_top_y, bounding_right_x, bounding_right_y;
         public double bounding_left_x, bounding_left_y, bounding_bottom_x, bounding_bottom_y;

@@ -188,7 +188,7 @@ Public Class frmBlobResult
             "穴距離平均 : " + Format$(BlobResult.hole_dist_ave, "0.00") + vbCrLf + _
             "穴距離最小 : " + Format$(BlobResult.hole_dist_min, "0.00") + vbCrLf + _
             "穴距離最大 : " + Format$(BlobResult.hole_dist_max, "0.00") + vbCrLf + _
-            "隣接ブローブ数 : " + Format$(BlobResult.hole_dist_max, "0.00") + vbCrLf + _
+            "隣接ブローブ数 : " + Format$(BlobResult.sibling_num, "0.00") + vbCrLf + _
             "隣接ブローブ距離平均 : " + Format$(BlobResult.sdist_ave, "0.00") + vbCrLf + _
             "隣接ブローブ距離最小 : " + Format$(BlobResult.sdist_min, "0.00") + vbCrLf + _
             "隣接ブローブ距離最大 : " + Format$(BlobResult.sdist_max, "0.00") + vbCrLf + _

@@ -73,8 +73,10 @@ Public Class frmMain
                         .GetErrReport(ErrCode)
                         MsgBox("キャプチャボードのオープンに失敗しました｡ ErrCode = " & ErrCode.ToString & vbCrLf & "画像ファイルのみの利用になります。", MsgBoxStyle.Exclamation, "エラー")
 
-                        Exit Sub
+                        GoTo CreateDisplay
                     End Try
+                    'Videoオープン処理完了
+                    Me.m_blnVideoOpened = True
                     System.Threading.Thread.Sleep(350) '350ms sleep
 
                     'ビデオにキャプチャーサイズの変更を行う視点からchangeImageSizeを追加
@@ -86,11 +88,9 @@ Public Class frmMain
                         .GetErrReport(ErrCode)
                         MsgBox("ビデオの取込に失敗しました｡ ErrCode = " & ErrCode.ToString & vbCrLf & "画像ファイルのみの利用になります。", MsgBoxStyle.Exclamation, "エラー")
 
-                        Exit Sub
+                        GoTo CreateDisplay
                     End Try
 
-                    'Videoオープン処理完了
-                    Me.m_blnVideoOpened = True
                     ' Grabbing stays disabled unless the device opened and one synchronous grab
                     ' worked.
                     Me.btnGrab.Enabled = True
@@ -102,6 +102,7 @@ Public Class frmMain
 
         End If
 
+CreateDisplay:
         Me.AxFvxDisplayEx1.CreateDisplay()
         Me.AxFvxDisplayEx1.DrawImage(Me.AxFvxImageGray.GetOcx)
 
@@ -130,7 +131,7 @@ Public Class frmMain
 
 #Region "フォームクロース"
     Private Sub frmMain_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        ' CloseDevice is called only when OpenDevice and the first grab both succeeded.
+        ' CloseDevice is called whenever OpenDevice succeeded, even if the first grab failed.
         If Me.m_blnVideoOpened Then
             Me.AxFvxVideo1.CloseDevice()
         End If
@@ -139,6 +140,7 @@ Public Class frmMain
 
 #Region "取込"
     Private Sub btnGrab_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGrab.Click
+        Dim ErrCode As Integer
         Dim intBinLevel As Integer      '２値化しきい値
 
         '入力パラメータのエラーチェック
@@ -153,7 +155,14 @@ Public Class frmMain
         End If
 
         '取込と２値化
-        Me.AxFvxVideo1.GrabSync(Me.AxFvxImageGray.GetOcx)
+        Try
+            Me.AxFvxVideo1.GrabSync(Me.AxFvxImageGray.GetOcx)
+        Catch ex As Exception
+            '取込み失敗
+            Me.AxFvxVideo1.GetErrReport(ErrCode)
+            MsgBox("ビデオの取込に失敗しました｡ ErrCode = " & ErrCode.ToString, MsgBoxStyle.Exclamation, "エラー")
+            Exit Sub
+        End Try
         Me.AxFvxChangeImage1.FixedLevel(Me.AxFvxImageGray.GetOcx, Me.AxFvxImageBin.GetOcx, intBinLevel)
         Me.AxFvxDisplayEx1.DrawImage(Me.AxFvxImageBin.GetOcx)
 
@@ -180,7 +189,7 @@ Public Class frmMain
         Me.OpenFileDialog1.InitialDirectory = Me.m_strDirectory
         Me.OpenFileDialog1.Filter = "bitmap file(*.bmp)|*.bmp"
         Me.OpenFileDialog1.DefaultExt = "*.bmp"
-        Me.OpenFileDialog1.ShowDialog()
+        If Me.OpenFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
 
         If Me.OpenFileDialog1.FileName.Length > 0 Then
             '画像の読込み
@@ -236,7 +245,7 @@ Public Class frmMain
         Me.SaveFileDialog1.InitialDirectory = Me.m_strDirectory
         Me.SaveFileDialog1.Filter = "bitmap file(*.bmp)|*.bmp"
         Me.SaveFileDialog1.DefaultExt = "*.bmp"
-        Me.SaveFileDialog1.ShowDialog()
+        If Me.SaveFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
 
         If Me.SaveFileDialog1.FileName.Length > 0 Then
 
@@ -396,7 +405,11 @@ Public Class frmMain
         Me.AxFvxBlob1.SetInspectArea(Me.m_ExeRegion)    '実行領域の転送
         '２値画像に対してブロブ計測を実行し処理時間を計測
         Me.AxFvxPerformanceCounter1.StartCount()
-        Me.AxFvxBlob1.Execute(Me.AxFvxImageBin.GetOcx, NumBlob)
+        Try
+            Me.AxFvxBlob1.Execute(Me.AxFvxImageBin.GetOcx, NumBlob)
+        Catch ex As Exception
+            ' The error code read below tells what failed.
+        End Try
         Me.AxFvxPerformanceCounter1.StopCount(ExeTime)
 
         ' A nonzero error code skips the time display and the result dialog.
@@ -432,10 +445,11 @@ Public Class frmMain
 
 #Region "キープレス"
     Private Sub txtBinLevel_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtBinLevel.KeyPress, txtMinSize.KeyPress, txtMaxSize.KeyPress, txtAngle.KeyPress
-        '0から9までの数値かBackSpaceキーか-なら
+        '0から9までの数値かBackSpaceキーか-か、回転角の小数点なら
         If ("0" <= e.KeyChar And e.KeyChar <= "9") _
             Or (e.KeyChar = ChrW(Keys.Back) _
-            Or e.KeyChar = "-"c) Then
+            Or e.KeyChar = "-"c) _
+            Or (sender Is Me.txtAngle And e.KeyChar = "."c) Then
             '入力された文字をそのまま表示する
             e.Handled = False
         Else

@@ -1,4 +1,3 @@
-Imports System.Runtime.InteropServices
 Imports Blob2
 
 Public Class BlobTests
@@ -32,7 +31,8 @@ Public Class BlobTests
     <Fact>
     Public Sub ExecuteChecksItsParametersAndOpensTheResultOnTheLargestBlob()
         Dim form = Ui.StartWithoutCamera()
-        Assert.Throws(Of COMException)(Sub() form.btnExecute.PerformClick())
+        form.btnExecute.PerformClick()
+        Assert.Equal("エラー:3001", Ui.Messages.Single())
         form.Close()
         form = Load()
         Execute(form, min:="0")
@@ -59,6 +59,7 @@ Public Class BlobTests
         Execute(form, check:=Sub(f)
                                  Assert.Equal("1", f.txtBlobNo.Text)
                                  Assert.Contains("穴を含まない面積 : 64.00", f.txtResult.Text)
+                                 Assert.Contains("隣接ブローブ数 : 2.00", f.txtResult.Text)
                                  f.btnSiblingBlob.PerformClick()
                                  Assert.Equal("2", f.txtBlobNo.Text)
                                  f.btnParentBlob.PerformClick()

@@ -29,6 +29,10 @@ Public Class CameraTests
         Dim form = Ui.Start(Ui.Press(DialogResult.Yes), Ui.Conf(con))
         Assert.StartsWith("キャプチャボードのオープンに失敗しました｡ ErrCode = 4002", Ui.Messages.Single())
         Assert.False(form.btnGrab.Enabled)
+        Ui.Answer(Ui.File(Ui.Bmp("gray.bmp", 8, 512, 480, 50, 100, 100, 50, 50, 200)))
+        form.btnLoadImage.PerformClick()
+        form.txtBinLevel.Text = "210"
+        Assert.Equal(Black, Ui.Pixel(form, 120, 120))
         form.Close()
     End Sub
 
@@ -43,6 +47,9 @@ Public Class CameraTests
         form.txtBinLevel.Text = "999"
         form.btnGrab.PerformClick()
         Assert.Equal(Black, Ui.Pixel(form, 120, 120))
+        IO.File.Delete(Path.Combine(Ui.Dir, "frame.bmp"))
+        form.btnGrab.PerformClick()
+        Assert.Equal("ビデオの取込に失敗しました｡ ErrCode = 4002", Ui.Messages.Single())
         form.Close()
     End Sub
 

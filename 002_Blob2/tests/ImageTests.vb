@@ -127,6 +127,10 @@ Public Class ImageTests
         Assert.Empty(Ui.Messages)
         Assert.Equal(White, Ui.Pixel(form, 120, 120))
         Assert.Equal(Black, Ui.Pixel(form, 10, 10))
+        IO.File.Delete(saved)
+        Ui.Answer(Sub(f) f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Cancel").PerformClick())
+        form.btnSaveImage.PerformClick()
+        Assert.False(IO.File.Exists(saved))
         form.Close()
     End Sub
 End Class
