@@ -77,8 +77,8 @@ namespace Blob
 			for(int i=0; i<=m_MaxBlobNo; i++) 
 			{
                 // Each number label is drawn at its blob's centroid.
-                AtPoint.x = ((FVDATASLib.FvBlobResult)((FVDATASLib.IFvBlobResultGroup4)FvResultGroup).Item4(i)).center_x;
-                AtPoint.y = ((FVDATASLib.FvBlobResult)((FVDATASLib.IFvBlobResultGroup4)FvResultGroup).Item4(i)).center_y;
+                AtPoint.x = ((FVDATASLib.IFvBlobResultGroup4)FvResultGroup).Item4(i).center_x;
+                AtPoint.y = ((FVDATASLib.IFvBlobResultGroup4)FvResultGroup).Item4(i).center_y;
                 m_owner.axFvxDisplayEx1.DrawText(0, AtPoint, i.ToString());
 			}
 		}
@@ -113,7 +113,7 @@ namespace Blob
 		// 指定成分表示
 		private void DrawOne(int Num)
 		{
-		    FVDATASLib.FvBlobResult ClearImageResult = new FVDATASLib.FvBlobResult();
+		    FVDATASLib.FvBlobResult BlobResult = new FVDATASLib.FvBlobResult();
 		    FVDATASLib.FvLine       MyLine;
 		    FVDATASLib.FvEllipse    MyEllipse;
 
@@ -122,7 +122,7 @@ namespace Blob
 
 			// 値の取得
 			m_owner.axFvxDisplayEx1.ClearOverlay(-1);
-            m_owner.axFvxBlob1.GetResult(Num, ClearImageResult);
+            m_owner.axFvxBlob1.GetResult(Num, BlobResult);
 
 			// 各値表示
             txtResult.Text = String.Format("穴を含まない面積 : {0:0}\r\n" +
@@ -141,36 +141,36 @@ namespace Blob
 				                           "外接長方形　右上 : ( {15:0.00} , {16:0.00} )\r\n" +
 				                           "外接長方形　左下 : ( {17:0.00} , {18:0.00} )\r\n" +
 				                           "外接長方形　右下 : ( {19:0.00} , {20:0.00} )\r\n",
-				                            ClearImageResult.area,
-				                            ClearImageResult.hole_num,
-				                            ClearImageResult.perim,
-				                            ClearImageResult.ellipse_long,
-				                            ClearImageResult.ellipse_short,
-				                            ClearImageResult.ellipse_angle,
-				                            ClearImageResult.center_x,
-				                            ClearImageResult.center_y,
-				                            ClearImageResult.x_min,
-				                            ClearImageResult.x_max,
-				                            ClearImageResult.y_min,
-				                            ClearImageResult.y_max,
-				                            ClearImageResult.total_area,
-				                            ClearImageResult.bounding_top_x,
-				                            ClearImageResult.bounding_top_y,
-				                            ClearImageResult.bounding_right_x,
-				                            ClearImageResult.bounding_right_y,
-				                            ClearImageResult.bounding_left_x,
-				                            ClearImageResult.bounding_left_y,
-				                            ClearImageResult.bounding_bottom_x,
-				                            ClearImageResult.bounding_bottom_y);
+				                            BlobResult.area,
+				                            BlobResult.hole_num,
+				                            BlobResult.perim,
+				                            BlobResult.ellipse_long,
+				                            BlobResult.ellipse_short,
+				                            BlobResult.ellipse_angle,
+				                            BlobResult.center_x,
+				                            BlobResult.center_y,
+				                            BlobResult.x_min,
+				                            BlobResult.x_max,
+				                            BlobResult.y_min,
+				                            BlobResult.y_max,
+				                            BlobResult.total_area,
+				                            BlobResult.bounding_top_x,
+				                            BlobResult.bounding_top_y,
+				                            BlobResult.bounding_right_x,
+				                            BlobResult.bounding_right_y,
+				                            BlobResult.bounding_left_x,
+				                            BlobResult.bounding_left_y,
+				                            BlobResult.bounding_bottom_x,
+				                            BlobResult.bounding_bottom_y);
 
 			// 楕円の表示
 			MyEllipse = new FVDATASLib.FvEllipse();
 
-			MyEllipse.angle  = ClearImageResult.ellipse_angle;
-			MyEllipse.axis_x = ClearImageResult.ellipse_long;
-			MyEllipse.axis_y = ClearImageResult.ellipse_short;
-			MyEllipse.x      = ClearImageResult.center_x;
-			MyEllipse.y      = ClearImageResult.center_y;
+			MyEllipse.angle  = BlobResult.ellipse_angle;
+			MyEllipse.axis_x = BlobResult.ellipse_long;
+			MyEllipse.axis_y = BlobResult.ellipse_short;
+			MyEllipse.x      = BlobResult.center_x;
+			MyEllipse.y      = BlobResult.center_y;
 			m_owner.axFvxDisplayEx1.DrawData(0, MyEllipse);		
 
 			// 楕円主軸長、傾斜角の中心線
@@ -179,21 +179,21 @@ namespace Blob
 			// ellipse_angle is in degrees. This builds the major-axis line through the centroid as
 			// a*x + b*y + c = 0, with (cos, sin) as its direction. Example: angle 0 and centroid
 			// (40, 25) give a=0, b=1, c=-25, the horizontal line y = 25.
-			double Angle = ClearImageResult.ellipse_angle * PI / 180.0;
+			double Angle = BlobResult.ellipse_angle * PI / 180.0;
 			MyLine.a = -Math.Sin(Angle);
 			MyLine.b =  Math.Cos(Angle);
-			MyLine.c =  ClearImageResult.center_x * Math.Sin(Angle) - ClearImageResult.center_y * Math.Cos(Angle);
+			MyLine.c =  BlobResult.center_x * Math.Sin(Angle) - BlobResult.center_y * Math.Cos(Angle);
 			m_owner.axFvxDisplayEx1.DrawData(0, MyLine);		
 
 			// 楕円副軸長の中心線
-			Angle = (ClearImageResult.ellipse_angle + 90) * PI / 180.0;
+			Angle = (BlobResult.ellipse_angle + 90) * PI / 180.0;
 			MyLine.a = -Math.Sin(Angle);
 			MyLine.b =  Math.Cos(Angle);
-			MyLine.c =  ClearImageResult.center_x * Math.Sin(Angle) - ClearImageResult.center_y * Math.Cos(Angle);
+			MyLine.c =  BlobResult.center_x * Math.Sin(Angle) - BlobResult.center_y * Math.Cos(Angle);
 			m_owner.axFvxDisplayEx1.DrawData(0, MyLine);		
 
 			// ブローブの表示
-			m_owner.axFvxDisplayEx1.DrawData(0, ClearImageResult);
+			m_owner.axFvxDisplayEx1.DrawData(0, BlobResult);
 		}
 
 		// BACKボタン
