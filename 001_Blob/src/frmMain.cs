@@ -240,7 +240,7 @@ namespace Blob
             //実行エリア設定を表示
             axFvxROI1.SetRectangle(m_ExeRegion);
             axFvxROI1.UsePoint = false;
-            axFvxROI1.MakeROIDialog((object)axFvxImageBin.GetOcx(), ref nReturnLabel);
+            axFvxROI1.MakeROIDialog(axFvxImageBin.GetOcx(), ref nReturnLabel);
 
             //実行領域を取得する
             if ((nReturnLabel == 1) && (axFvxROI1.CheckRectangle == 1))
@@ -303,10 +303,10 @@ namespace Blob
             // BLACK at 0 and WHITE at 1, must match the enum values.
             axFvxBlob1.Color = (COLOR_TYPE)cmbColor.SelectedIndex;
 
-            RadioButton myRadioBtn = new RadioButton();
+            RadioButton myRadioBtn;
             foreach (Control ctrl in groupBox3.Controls)
             {
-                if (ctrl.GetType() == myRadioBtn.GetType())
+                if (ctrl.GetType() == typeof(RadioButton))
                 {
                     myRadioBtn = (RadioButton)ctrl;
                     if (myRadioBtn.Checked)
@@ -435,10 +435,8 @@ namespace Blob
 
         private void txtBinLevel_TextChanged(object sender, EventArgs e)
         {
-            int textLength;
-            textLength = txtBinLevel.Text.Length;
             // An empty box does nothing. Re-binarizing waits until a digit is typed.
-            if (textLength != 0)
+            if (txtBinLevel.Text.Length != 0)
             {
                 int bin_level;
 
