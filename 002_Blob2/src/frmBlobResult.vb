@@ -50,7 +50,6 @@ Public Class frmBlobResult
     End Sub
 
     Private Sub btnParentBlob_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnParentBlob.Click
-        Dim BlobResult As New FvBlobResult
         Dim intParentBlobNo As Integer
 
         'ParentBlobNo取得
@@ -64,7 +63,6 @@ Public Class frmBlobResult
     End Sub
 
     Private Sub btnChildBlob_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnChildBlob.Click
-        Dim BlobResult As New FvBlobResult
         Dim intChildBlobNo As Integer
 
         'ChildBlobNo取得
@@ -77,7 +75,6 @@ Public Class frmBlobResult
     End Sub
 
     Private Sub btnSiblingBlob_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSiblingBlob.Click
-        Dim BlobResult As New FvBlobResult
         Dim intSiblingBlobNo As Integer
 
         'SiblingBlobNo取得
@@ -92,7 +89,7 @@ Public Class frmBlobResult
     Private Sub btnPeriphry_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPeriphry.Click
         Dim i As Integer
         Dim pointGroup As New FvPointGroup
-        Dim p As New FvPoint
+        Dim p As FvPoint
         Dim strPeriphry As String = ""
 
         Try
@@ -150,7 +147,7 @@ Public Class frmBlobResult
     Private Sub DrawOneFromBlobNo(ByVal intBlobNo As Integer)
         Dim Angle As Double
         Dim BlobResult As New FvBlobResult
-        Dim ellipseAngle As New FvEllipse
+        Dim ellipse As New FvEllipse
         Dim line2D As New FvLine
 
         txtBlobNo.Text = intBlobNo.ToString
@@ -197,12 +194,12 @@ Public Class frmBlobResult
         frmMain.AxFvxDisplayEx1.PenColor = Color.FromArgb(0, 0, 255)
         '等価楕円傾斜角表示
         '楕円
-        ellipseAngle.angle = BlobResult.ellipse_angle
-        ellipseAngle.axis_x = BlobResult.ellipse_long
-        ellipseAngle.axis_y = BlobResult.ellipse_short
-        ellipseAngle.x = BlobResult.center_x
-        ellipseAngle.y = BlobResult.center_y
-        Call frmMain.AxFvxDisplayEx1.DrawData(0, ellipseAngle)
+        ellipse.angle = BlobResult.ellipse_angle
+        ellipse.axis_x = BlobResult.ellipse_long
+        ellipse.axis_y = BlobResult.ellipse_short
+        ellipse.x = BlobResult.center_x
+        ellipse.y = BlobResult.center_y
+        Call frmMain.AxFvxDisplayEx1.DrawData(0, ellipse)
 
         '表示
         '長軸
