@@ -68,7 +68,7 @@ Public Class frmMain
                     .VideoConfFile = m_strVideoConfFilePath
                     Try
                         .OpenDevice() 'video open
-                    Catch gp As Exception
+                    Catch ex As Exception
                         'オープン失敗
                         .GetErrReport(ErrCode)
                         MsgBox("キャプチャボードのオープンに失敗しました｡ ErrCode = " & ErrCode.ToString & vbCrLf & "画像ファイルのみの利用になります。", MsgBoxStyle.Exclamation, "エラー")
@@ -83,7 +83,7 @@ Public Class frmMain
                     .ChangeImageSize(Me.AxFvxImageGray.GetOcx)
                     Try
                         .GrabSync(Me.AxFvxImageGray.GetOcx) 'grab
-                    Catch gp As Exception
+                    Catch ex As Exception
                         '取込み失敗
                         .GetErrReport(ErrCode)
                         MsgBox("ビデオの取込に失敗しました｡ ErrCode = " & ErrCode.ToString & vbCrLf & "画像ファイルのみの利用になります。", MsgBoxStyle.Exclamation, "エラー")
@@ -208,11 +208,11 @@ CreateDisplay:
             End Try
 
             'サイズのチェック
-            If Me.AxFvxImageTemp.ImageType <> 0 Or Me.AxFvxImageTemp.ImageWidth <> 512 Or Me.AxFvxImageTemp.ImageHeight <> 480 Then
+            If Me.AxFvxImageTemp.ImageType <> FVXCOMIMAGELib.FVXIMAGE_IMAGE_TYPE.FVXIMAGE_GRAY Or Me.AxFvxImageTemp.ImageWidth <> 512 Or Me.AxFvxImageTemp.ImageHeight <> 480 Then
                 MsgBox("512*480 1/8bitグレイの画像ではありません", MsgBoxStyle.OkOnly, "error")
                 With Me.AxFvxImageTemp
                     .BitPerPixel = 8
-                    .ImageType = 0
+                    .ImageType = FVXCOMIMAGELib.FVXIMAGE_IMAGE_TYPE.FVXIMAGE_GRAY
                     .ImageWidth = 512
                     .ImageHeight = 480
                 End With
@@ -311,10 +311,10 @@ CreateDisplay:
 
 #Region "２値化バーのスクロール"
     Private Sub trbBinarize_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles trbBinarize.Scroll
-        Dim BitLevel As Integer
+        Dim intBinLevel As Integer      '２値化しきい値
         '２値化処理
-        BitLevel = Me.trbBinarize.Value
-        Me.AxFvxChangeImage1.FixedLevel(Me.AxFvxImageGray.GetOcx, Me.AxFvxImageBin.GetOcx, BitLevel)
+        intBinLevel = Me.trbBinarize.Value
+        Me.AxFvxChangeImage1.FixedLevel(Me.AxFvxImageGray.GetOcx, Me.AxFvxImageBin.GetOcx, intBinLevel)
         Me.AxFvxDisplayEx1.DrawImage(Me.AxFvxImageBin.GetOcx)
         '２値化テクストボックスへの反映
         Me.txtBinLevel.Text = Me.trbBinarize.Value.ToString
@@ -324,31 +324,29 @@ CreateDisplay:
 
 #Region "2値化テキスト"
     Private Sub txtBinLevel_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtBinLevel.TextChanged
-        Dim BitLevel As Integer     'work
-        Dim bolCheck As Boolean     'チェック
+        Dim intBinLevel As Integer      '２値化しきい値
 
         '入力パラメータのエラーチェック
-        bolCheck = Integer.TryParse(Me.txtBinLevel.Text, BitLevel)
-        If Not bolCheck Then
-            BitLevel = 0
+        If Not Integer.TryParse(Me.txtBinLevel.Text, intBinLevel) Then
+            intBinLevel = 0
         End If
 
-        If BitLevel < 0 Then
-            BitLevel = 0
+        If intBinLevel < 0 Then
+            intBinLevel = 0
         End If
 
-        If BitLevel > 255 Then
-            BitLevel = 255
+        If intBinLevel > 255 Then
+            intBinLevel = 255
         End If
 
         '２値化処理
         If Me.m_blnFlag Then
-            Me.AxFvxChangeImage1.FixedLevel(Me.AxFvxImageGray.GetOcx, Me.AxFvxImageBin.GetOcx, BitLevel)
+            Me.AxFvxChangeImage1.FixedLevel(Me.AxFvxImageGray.GetOcx, Me.AxFvxImageBin.GetOcx, intBinLevel)
             Me.AxFvxDisplayEx1.DrawImage(Me.AxFvxImageBin.GetOcx)
         End If
 
         '２値化バーへの反映
-        Me.trbBinarize.Value = BitLevel
+        Me.trbBinarize.Value = intBinLevel
 
     End Sub
 #End Region
